@@ -69,7 +69,7 @@ Module Module1
                     Select Nome = c.Nome, Sobrenome = c.Sobrenome, Data = lig.Data, Duracao = lig.Duracao
 
         For Each dada In dados
-            Console.WriteLine(" {0} – {1} {2} ({3} min)", dada.Data.ToString("dd MMM HH:m"), dada.Nome,
+            Console.WriteLine(" {0} – {1} {2} ({3} min)", dada.Data.ToString("dd MMM HH:mm"), dada.Nome,
                               dada.Sobrenome, dada.Duracao)
         Next
 
