@@ -88,7 +88,7 @@ Module Module1
         ' Filtering before grouping counts only received calls. A number with no received call
         ' forms no group, so Average never sees an empty group. For 9553 8487 the received calls
         ' last 2, 3, 5 and 21 minutes, giving count 4, total 31 and average 7.75.
-        Dim enviadas = From ligacao In ligacoes Where ligacao.Recebida = True _
+        Dim recebidas = From ligacao In ligacoes Where ligacao.Recebida = True _
                        Group ligacao By Numero = ligacao.Numero Into lig = Group _
                        Join cont In contatos On Numero Equals cont.Telefone _
                        Order By cont.Nome, cont.Sobrenome _
@@ -96,11 +96,11 @@ Module Module1
                        Media = lig.Average(Function(l) l.Duracao), Total = lig.Sum(Function(l) l.Duracao)
 
 
-        For Each env In enviadas
+        For Each rec In recebidas
             ' Average over Integer durations is a Double, and it is rounded to two places only
             ' here for display.
-            Console.WriteLine("{0} {1} - ligações: {2}, Tempo: {3} mins, Média: {4} mins ", env.Nome, env.Sobrenome,
-                              env.Conta, env.Total, Math.Round(env.Media, 2))
+            Console.WriteLine("{0} {1} - ligações: {2}, Tempo: {3} mins, Média: {4} mins ", rec.Nome, rec.Sobrenome,
+                              rec.Conta, rec.Total, Math.Round(rec.Media, 2))
         Next
 
         Console.ReadKey()
