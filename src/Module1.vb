@@ -68,9 +68,9 @@ Module Module1
         Dim dados = From lig In ligacoes Join c In contatos On lig.Numero Equals c.Telefone _
                     Select Nome = c.Nome, Sobrenome = c.Sobrenome, Data = lig.Data, Duracao = lig.Duracao
 
-        For Each dada In dados
-            Console.WriteLine(" {0} – {1} {2} ({3} min)", dada.Data.ToString("dd MMM HH:mm"), dada.Nome,
-                              dada.Sobrenome, dada.Duracao)
+        For Each dado In dados
+            Console.WriteLine(" {0} – {1} {2} ({3} min)", dado.Data.ToString("dd MMM HH:mm"), dado.Nome,
+                              dado.Sobrenome, dado.Duracao)
         Next
 
         Console.ReadKey()
